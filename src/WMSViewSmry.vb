@@ -63,6 +63,7 @@ Public Class WMSViewSmry
         AlowExport = Mid$(sAccess, 6, 1) = "1"
         AlowEmail = Mid$(sAccess, 7, 1) = "1"
         cmdPrnt.Visible = AlowPrnt
+        CompanyProfileToolStripMenuItem.Visible = AlowExport
         cmdPrnt.Enabled = True
 
         ' A missing or unreadable date file keeps mcalcdate as it was.
@@ -167,13 +168,11 @@ Public Class WMSViewSmry
         System.IO.File.WriteAllText(sStartupPath + "\parameters\" & "calcdate.txt", Format(mcalcdate, sDtQuery))
         On Error GoTo 0
 
-        ' A limit of 0 means no limit. The day count includes both ends: with a limit of 30, a
-        ' date 30 days back counts as 31 and is refused. The date is then reset to today minus 30
-        ' and the run stops.
+        ' A limit of 0 means no limit. With a limit of 30, a date 30 days back is allowed and an
+        ' older one is refused. The date is then reset to today minus 30 and the run stops.
         If sReportLimitDays <> 0 Then
             irow = 0
             irow = DateDiff(DateInterval.Day, mcalcdate, Now())
-            irow = irow + 1
             If irow > sReportLimitDays Then
                 mcalcdate = (Now()).AddDays(sReportLimitDays * -1)
                 calcdate.Value = mcalcdate
@@ -361,11 +360,11 @@ Public Class WMSViewSmry
             .Columns("holdqty").Width = 100
             .Columns("holdqty").HeaderText = "Hold-Qty"
 
-            .Columns("ReleaseQty").Width = 100
-            .Columns("ReleaseQty").HeaderText = "Release-Qty"
+            .Columns("releaseqty").Width = 100
+            .Columns("releaseqty").HeaderText = "Release-Qty"
 
-            .Columns("BalanceHoldQty").Width = 100
-            .Columns("BalanceHoldQty").HeaderText = "Balance-Hold-Qty"
+            .Columns("balanceholdqty").Width = 100
+            .Columns("balanceholdqty").HeaderText = "Balance-Hold-Qty"
         End With
         On Error Resume Next
         ' An empty result or a failed sum is ignored, so the grid still shows.
@@ -443,6 +442,17 @@ Public Class WMSViewSmry
     End Sub
 
     Private Sub CompanyProfileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CompanyProfileToolStripMenuItem.Click
+        Dim sSaveDlg As SaveFileDialog
+        If DataGridView1.Rows.Count <= 0 Then
+            MsgBox("Data not exist for selected criteria")
+        Else
+            ' Excel opens the HTML report as a sheet.
+            sSaveDlg = New SaveFileDialog
+            sSaveDlg.Filter = "Excel files (*.xls)|*.xls"
+            If sSaveDlg.ShowDialog() = DialogResult.OK Then
+                System.IO.File.WriteAllText(sSaveDlg.FileName, ConvertToHtmlFile())
+            End If
+        End If
     End Sub
 
     Private Sub ExitToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem2.Click
@@ -467,9 +477,8 @@ Public Class WMSViewSmry
 
         For si = 0 To BranchList.Items.Count - 1
             BranchList.SelectedItem = si
-            ' Only the first character of the item text is compared, so "12 - X" reads as branch
-            ' 1.
-            If Val(Microsoft.VisualBasic.Left(UCase(BranchList.Items(si).ToString), 1)) = sBranCode Then
+            ' The code before the hyphen is compared, so "12 - X" reads as branch 12.
+            If Val(UCase(BranchList.Items(si).ToString)) = sBranCode Then
                 BranchList.SetItemCheckState(si, CheckState.Checked)
             Else
                 BranchList.SetItemCheckState(si, CheckState.Unchecked)
