@@ -4,25 +4,25 @@ Imports Npgsql
 
 ' Session values and data access shared by the screens. The start fills the session values.
 Public Module Globals
-    Public sComponentPath As String = ""
-    Public sStartupPath As String = ""
-    Public sMenudesc As String = ""
-    Public sCompName As String = ""
-    Public scompnameprint As String = ""
-    Public sUserId As String = ""
+    Public sComponentPath As String
+    Public sStartupPath As String
+    Public sMenudesc As String
+    Public sCompName As String
+    Public scompnameprint As String
+    Public sUserId As String
     Public sBranCode As Decimal
-    Public sAccess As String = ""
+    Public sAccess As String
     Public mcalcdate As Date
-    Public sDTDefaultFMT As String = "dd/MMM/yyyy"
-    Public sDtQuery As String = "yyyy-MM-dd"
-    Public sYearTag As String = ""
+    Public sDTDefaultFMT As String
+    Public sDtQuery As String
+    Public sYearTag As String
     Public sReportLimitDays As Integer
-    Public sbranlist As String = ""
+    Public sbranlist As String
     Public dtbranches As DataTable
     Public snoofbranches As Integer
     ' "MSSQL" for SQL Server, "PGSQL" for PostgreSQL.
-    Public dsnCompType As String = "MSSQL"
-    Public dsnCompStr As String = ""
+    Public dsnCompType As String
+    Public dsnCompStr As String
 
     ' Runs the query and returns its rows. Values in sParams go to @p0, @p1, ... in order.
     Public Function getdata(ByVal sType As String, ByVal sConnStr As String, ByVal sQuery As String, ByVal ParamArray sParams() As Object) As DataTable
