@@ -78,9 +78,10 @@ Public Module Globals
     ' Shows the source behind a report row. "WMS Stock Ledger": the item's movements, of all
     ' branches when sBran is 0.
     Public Sub ShowSource(ByVal sSourceName As String, ByVal sCode As String, ByVal sBran As Decimal)
-        Dim frmSource As New HelpList
+        Dim frmSource As HelpList
         Dim sQuery As String
         If sSourceName = "WMS Stock Ledger" Then
+            frmSource = New HelpList
             frmSource.Text = sSourceName & " : " & sCode
             sQuery = "select vochdate,vochtype,vochno,brancode,locacode,qty*drcrsign as qty,holdqty,releaseqty from wmstran" & sYearTag & " "
             sQuery = sQuery & "where (iscancel is null or iscancel<=0) and itemcode=@p0 "
