@@ -27,8 +27,8 @@ Partial Class WMSViewSmry
         Me.Label3 = New System.Windows.Forms.Label
         Me.tbalqty = New System.Windows.Forms.TextBox
         Me.MenuStrip = New System.Windows.Forms.MenuStrip
-        Me.GeneralLedgerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.CompanyProfileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.FileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ExportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator8 = New System.Windows.Forms.ToolStripSeparator
         Me.ExitToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem
         Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -104,25 +104,25 @@ Partial Class WMSViewSmry
         'MenuStrip
         '
         Me.MenuStrip.BackColor = System.Drawing.Color.Lavender
-        Me.MenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GeneralLedgerToolStripMenuItem, Me.ExitToolStripMenuItem})
+        Me.MenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.ExitToolStripMenuItem})
         Me.MenuStrip.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip.Name = "MenuStrip"
         Me.MenuStrip.Size = New System.Drawing.Size(1082, 24)
         Me.MenuStrip.TabIndex = 310
         Me.MenuStrip.Text = "MenuStrip"
         '
-        'GeneralLedgerToolStripMenuItem
+        'FileToolStripMenuItem
         '
-        Me.GeneralLedgerToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CompanyProfileToolStripMenuItem, Me.ToolStripSeparator8, Me.ExitToolStripMenuItem2})
-        Me.GeneralLedgerToolStripMenuItem.Name = "GeneralLedgerToolStripMenuItem"
-        Me.GeneralLedgerToolStripMenuItem.Size = New System.Drawing.Size(37, 20)
-        Me.GeneralLedgerToolStripMenuItem.Text = "&File"
+        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExportToolStripMenuItem, Me.ToolStripSeparator8, Me.ExitToolStripMenuItem2})
+        Me.FileToolStripMenuItem.Name = "FileToolStripMenuItem"
+        Me.FileToolStripMenuItem.Size = New System.Drawing.Size(37, 20)
+        Me.FileToolStripMenuItem.Text = "&File"
         '
-        'CompanyProfileToolStripMenuItem
+        'ExportToolStripMenuItem
         '
-        Me.CompanyProfileToolStripMenuItem.Name = "CompanyProfileToolStripMenuItem"
-        Me.CompanyProfileToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
-        Me.CompanyProfileToolStripMenuItem.Text = "Export to Excel"
+        Me.ExportToolStripMenuItem.Name = "ExportToolStripMenuItem"
+        Me.ExportToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
+        Me.ExportToolStripMenuItem.Text = "Export to Excel"
         '
         'ToolStripSeparator8
         '
@@ -436,8 +436,8 @@ Partial Class WMSViewSmry
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents tbalqty As System.Windows.Forms.TextBox
     Friend WithEvents MenuStrip As System.Windows.Forms.MenuStrip
-    Friend WithEvents GeneralLedgerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents CompanyProfileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ExitToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -39,7 +39,7 @@ Public Class WMSViewSmry
         End Select
     End Function
 
-    Private Sub NActiveList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub WMSViewSmry_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim dtBranchTable As DataTable
         Dim dtLocaTable As DataTable
         Dim mVersion As String = ""
@@ -63,7 +63,7 @@ Public Class WMSViewSmry
         AlowExport = Mid$(sAccess, 6, 1) = "1"
         AlowEmail = Mid$(sAccess, 7, 1) = "1"
         cmdPrnt.Visible = AlowPrnt
-        CompanyProfileToolStripMenuItem.Visible = AlowExport
+        ExportToolStripMenuItem.Visible = AlowExport
         cmdPrnt.Enabled = True
 
         ' A missing or unreadable date file keeps mcalcdate as it was.
@@ -122,12 +122,12 @@ Public Class WMSViewSmry
         End If
     End Sub
 
-    Private Sub h_acctcdfm_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles h_itemcdfm.Click
+    Private Sub h_itemcdfm_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles h_itemcdfm.Click
         ' The ">" button and F2 open the same lookup, and its result replaces the typed code.
         itemcdfm.Text = HelpShow("itemcode", Me.Name, itemcdfm.Text, "itemcode", sBranCode, "")
         itemcdfm.Focus()
     End Sub
-    Private Sub acctcdfm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles itemcdfm.KeyDown
+    Private Sub itemcdfm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles itemcdfm.KeyDown
         If e.KeyCode = Keys.F2 Then
             itemcdfm.Text = HelpShow("itemcode", Me.Name, itemcdfm.Text, "itemcode", sBranCode, "")
             itemcdfm.Focus()
@@ -405,7 +405,7 @@ Public Class WMSViewSmry
 
     End Sub
 
-    Private Sub NActiveList_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+    Private Sub WMSViewSmry_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
         Cursor = System.Windows.Forms.Cursors.Default
     End Sub
 
@@ -441,7 +441,7 @@ Public Class WMSViewSmry
         On Error GoTo 0
     End Sub
 
-    Private Sub CompanyProfileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CompanyProfileToolStripMenuItem.Click
+    Private Sub ExportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportToolStripMenuItem.Click
         Dim sSaveDlg As SaveFileDialog
         If DataGridView1.Rows.Count <= 0 Then
             MsgBox("Data not exist for selected criteria")

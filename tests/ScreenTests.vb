@@ -14,7 +14,7 @@ Public Class ScreenTests
         Assert.Empty(frm.LocaList.CheckedItems)
         Assert.Equal("Good", frm.stocktypedesc.Text)
         Assert.True(frm.cmdPrnt.Available)
-        Assert.True(frm.CompanyProfileToolStripMenuItem.Available)
+        Assert.True(frm.ExportToolStripMenuItem.Available)
         frm.Close()
     End Sub
 
@@ -132,7 +132,7 @@ Public Class ScreenTests
         Dim frm As WMSViewSmry = OpenScreen()
         frm.cmdShowReport.PerformClick()
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString & ".xls")
-        Dialog(Sub() frm.CompanyProfileToolStripMenuItem.PerformClick(), Sub(f)
+        Dialog(Sub() frm.ExportToolStripMenuItem.PerformClick(), Sub(f)
                                                                              Dim boxes = f.Controls.OfType(Of ComboBox)()
                                                                              boxes.First(Function(c) c.Focused).Text = path
                                                                              f.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()

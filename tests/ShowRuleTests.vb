@@ -8,7 +8,7 @@ Public Class ShowRuleTests
                                                 snoofbranches = 1
                                             End Sub)
         Assert.False(frm.cmdPrnt.Available)
-        Assert.False(frm.CompanyProfileToolStripMenuItem.Available)
+        Assert.False(frm.ExportToolStripMenuItem.Available)
         Assert.False(frm.BranchList.Visible)
         Assert.False(frm.BranAll.Visible)
         Assert.Equal({0}, frm.BranchList.CheckedIndices.Cast(Of Integer).ToArray)
