@@ -7,21 +7,19 @@ Imports Microsoft.Win32
 Public Class WMSViewSmry
     Dim misErrors As VariantType
     Dim mQuery As String
-    Dim mErrMessage As String
     Dim AlowAdd, AlowEdt, AlowDel, AlowPrnt As Boolean
     Dim dtTable As DataTable
     Dim AlowExport As Boolean
     Dim AlowEmail As Boolean
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
-        Dim nextCtrl As Control
         ' WParam holds the bare key code without modifier bits, so Shift+Enter also matches here.
         Dim Ckey As Keys = msg.WParam.ToInt32
         Select Case Ckey
             Case Keys.Enter
                 ' In these editors Enter moves to the next control as Tab would. Returning True
                 ' stops the key going any further.
-                Select Case Me.ActiveControl.GetType.Name.Trim.ToString.ToUpper
+                Select Case Me.ActiveControl.GetType.Name.Trim.ToUpper
                     Case "TextBox".ToUpper
                         SendKeys.Send("{tab}")
                         Return True
@@ -108,7 +106,6 @@ Public Class WMSViewSmry
     End Sub
     Private Sub BindStockTypes()
         Dim dtTable As DataTable
-        Dim rsTable As DataTable
 
         dtTable = getdata(dsnCompType, dsnCompStr, "select * from icstocktypes order by stocktypecode ")
         stocktypedesc.DisplayMember = "stocktypedesc"
@@ -145,21 +142,11 @@ Public Class WMSViewSmry
         End If
     End Sub
     Private Sub cmdShowReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdShowReport.Click
-        Dim mbrans As String
         Dim mlocas As String
         Dim strBr() As String
         Dim sStr As String
-        Dim pcell As Object
         Dim sobj, sobj1 As Object
-        Dim mqry1, mqry2, mqry3 As String
-        Dim scaleqty As Decimal
-        Dim status As String = ""
-        Dim sFilterStr As String = ""
-        Dim sFltrStr As String = ""
         Dim irow As Integer
-        Dim lParam As String = ""
-        Dim mdndatefilter As String = ""
-        Dim mdnduedtfilter As String = ""
 
         mcalcdate = calcdate.Value
         On Error Resume Next
@@ -171,7 +158,6 @@ Public Class WMSViewSmry
         ' A limit of 0 means no limit. With a limit of 30, a date 30 days back is allowed and an
         ' older one is refused. The date is then reset to today minus 30 and the run stops.
         If sReportLimitDays <> 0 Then
-            irow = 0
             irow = DateDiff(DateInterval.Day, mcalcdate, Now())
             If irow > sReportLimitDays Then
                 mcalcdate = (Now()).AddDays(sReportLimitDays * -1)
@@ -329,7 +315,6 @@ Public Class WMSViewSmry
 
         mQuery = mQuery & "order by 1,2 "
 
-        dtTable = New DataTable("RptTable")
         dtTable = getdata(dsnCompType, dsnCompStr, mQuery)
 
         DataGridView1.DataSource = dtTable.DefaultView
@@ -392,7 +377,6 @@ Public Class WMSViewSmry
             MsgBox("Data not exist for selected criteria")
         Else
             Cursor = System.Windows.Forms.Cursors.AppStarting
-            sHTMLStr = ""
             sHTMLStr = ConvertToHtmlFile()
             Cursor = System.Windows.Forms.Cursors.Default
             sHTMLRpt = New ShowHTMLRpt
@@ -419,14 +403,8 @@ Public Class WMSViewSmry
     Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
         Dim mItemCode As String
         Dim mBrancode As Decimal
-        Dim bObj As Object
-        Dim eobj As Object
-        Dim rptPgm As Object
-        Dim srptname As String
-        Dim dobj As Object
 
         mBrancode = 0
-        Dim ftext As String = ""
         mItemCode = ""
         On Error Resume Next
         ' Errors are ignored here. A header double-click (row -1) or a failed read leaves the item
@@ -493,9 +471,6 @@ Public Class WMSViewSmry
     End Sub
 
     Private Function ConvertToHtmlFile() As String
-        Dim strHtml As String = ""
-        Dim sHeader As String
-        Dim sdata As String
         Dim i, j As Integer
         Dim clsHtml As System.Text.StringBuilder
         clsHtml = New System.Text.StringBuilder()
@@ -518,12 +493,6 @@ Public Class WMSViewSmry
         clsHtml.Append("<center><h3>WMS Stock Summary</center></h3>")
         clsHtml.Append("<center><h3>As On Dated : " & Format(calcdate.Value, sDTDefaultFMT) & "</center></h3>")
         clsHtml.Append("<br />")
-
-        sHeader = ""
-        sHeader = "ROWID,ITEMCODE,ITEMDESC,BRANDDESC,PKNGUNIT,QTY,HOLDQTY,RELEASEQTY,BALANCEHOLDQTY"
-
-        sdata = ""
-        sdata = "ROWID,QTY,HOLDQTY,RELEASEQTY,BALANCEHOLDQTY"
 
         clsHtml.Append("<p class='ex1'>")
         clsHtml.Append("<table width='100%' align='center' border='1px' cellpadding='5' cellspacing='0' ")
@@ -600,9 +569,7 @@ Public Class WMSViewSmry
         clsHtml.Append("</p>")
         clsHtml.Append("</body>")
         clsHtml.Append("</html>")
-        strHtml = clsHtml.ToString
-
-        ConvertToHtmlFile = strHtml
+        ConvertToHtmlFile = clsHtml.ToString
     End Function
     Private Sub Label31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label31.Click
     End Sub
