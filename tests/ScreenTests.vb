@@ -1,6 +1,6 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-' One test a job of the screen (shared/JOBS.md), through its own controls.
+' One test for each task of the screen, through its own controls.
 Public Class ScreenTests
     <Fact>
     Public Sub StartOpensScreenWithSession()
